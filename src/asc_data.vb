@@ -12,9 +12,9 @@ Module asc_data
             fs.Close()
         Next i
         For j = 0 To step_N - 1 Step output_interval
-            asc_data(j, 0) = timestep * j
+            asc_data(j \ output_interval, 0) = timestep * j
             For i = 1 To ex_id.Length - 1
-                asc_data(j, i) = ex_data(i, j)
+                asc_data(j \ output_interval, i) = ex_data(i, j)
             Next i
         Next j
         ReDim ex_data(0, 0)

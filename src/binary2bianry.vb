@@ -38,6 +38,11 @@ Public Class binary2bianry
 
 
     Private Sub binary2bianry_Load(sender As Object, e As EventArgs) Handles Me.Load
+        Call license.process_call_license(str_version, enable_index)
+        If enable_index = 0 Then
+            Me.Close()
+            Exit Sub
+        End If
         ' Restores the input and output folder boxes from what btn_rii last recorded.
         Call recordii.process_read_rii(txt_dir_in, txt_dir_out)
     End Sub
@@ -453,8 +458,8 @@ Public Class binary2bianry
                             If rbtn_FB.Checked Then
                                 ' The size counts ex_id.Length, including slot 0, at 4 bytes each.
                                 ' For example, 11 × 6000 × 4 / 2 = 132000 bytes, which gives
-                                ' indices 0 to 131999. A non-integer bound is rounded.
-                                Dim ds(((ex_id.Length * value_length_timestep * 4) / sc_rate - 1)) As Byte
+                                ' indices 0 to 131999. Rows are steps 0, N, 2N…, so the count rounds up.
+                                Dim ds(ex_id.Length * 4 * ((value_length_timestep - 1) \ sc_rate + 1) - 1) As Byte
 
                                 Call binary_data.process_binary_data(ds, exsit_file, var_timestep, value_length_timestep, ex_id, ex_sections, ex_variables, ex_unit, ex_mult, sc_rate)
 
@@ -464,10 +469,10 @@ Public Class binary2bianry
                                 ReDim ds(0)
                             ElseIf rbtn_FA.Checked Or rbtn_BA.Checked Then
                                 ' One row per output step and one column per ex_id slot.
-                                Dim fds(value_length_timestep / sc_rate - 1, ex_id.Length - 1) As Single
+                                Dim fds((value_length_timestep - 1) \ sc_rate, ex_id.Length - 1) As Single
 
                                 Call asc_data.process_asc_data(fds, exsit_file, var_timestep, value_length_timestep, ex_id, ex_sections, ex_variables, ex_unit, ex_mult, sc_rate)
-                                Call write_asc.process_write_asc(fds, str_thread(j), out_type, ex_id, ex_name, ex_unit, value_length_timestep, output_thread)
+                                Call write_asc.process_write_asc(fds, str_thread(j), out_type, ex_id, ex_name, ex_unit, fds.GetLength(0), output_thread)
 
                                 ReDim fds(0, 0)
                             End If

@@ -413,6 +413,8 @@ Public Class binary2bianry
 
                     ' Unlike btn_dg, this processes every subfolder of each checked DLC.
                     For j As Integer = 0 To str_thread.Length - 1
+                        ' Mono ends the path with "/run"; the writers take the run name after the last "\".
+                        str_thread(j) = str_thread(j).Replace("/", "\")
                         Dim str_files() As String = Directory.GetFiles(str_thread(j))
 
                         ' Holds the first file per channel in ex_id order, with slot 0 unused. A

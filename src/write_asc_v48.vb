@@ -6,7 +6,6 @@ Module write_asc_v48
         Dim num_single As Single
         Dim num_string As String
         Dim s_all As String = ""
-        zz = zz.Replace("/", "\")
 
         If asc_type = "F" Then
             '1 ------------define the output string to write to ascii file

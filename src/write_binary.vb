@@ -8,7 +8,6 @@ Module write_binary
     ''' 4480, then the raw data bytes.
     ''' </summary>
     Public Sub process_write_binary(ByVal out_folder As String, ByVal zz As String, ByVal ex_id As String(), ByVal binary_data As Byte())
-        zz = zz.Replace("/", "\")
         Dim fs As FileStream = New FileStream(out_folder & "\" & zz.Substring(zz.LastIndexOf("\") + 1) & ".bin", FileMode.Create, FileAccess.Write)
         Dim sw_bin As BinaryWriter = New BinaryWriter(fs)
         Dim chars As Char() = zz.Substring(zz.LastIndexOf("\") + 1).ToCharArray()

@@ -4,7 +4,6 @@
  * WritePrivateProfileStringA writes or replaces a key, adding the section or the file. */
 #include <ctype.h>
 #include <stdio.h>
-#include <stdlib.h>
 #include <string.h>
 #include <strings.h>
 
@@ -86,13 +85,13 @@ int GetPrivateProfileStringA(const char *section, const char *key, const char *d
                              char *returned, int size, const char *file)
 {
     char path[LINE_LEN];
-    const char *value = def ? def : "";
+    const char *value = def;
     int end, n, k, len;
     if (size <= 0)
         return 0;
     unix_path(file, path, sizeof path);
     n = read_lines(path);
-    k = n > 0 ? find_key(n, section, key, &end) : -1;
+    k = find_key(n, section, key, &end);
     if (k >= 0)
         value = key_value(lines[k], key);
     len = (int)strlen(value);
@@ -110,27 +109,23 @@ int WritePrivateProfileStringA(const char *section, const char *key, const char 
 {
     char path[LINE_LEN];
     FILE *f;
-    int i, end, k, n;
+    int i, end, k, n, at;
     unix_path(file, path, sizeof path);
     n = read_lines(path);
-    if (n < 0)
-        n = 0;
     k = find_key(n, section, key, &end);
+    at = k >= 0 ? k : end; /* where the key line goes: in place of the old one, else after its section */
     f = fopen(path, "wb");
     if (!f)
         return 0;
     for (i = 0; i < n; i++) {
-        if (i == k) {
-            fprintf(f, "%s=%s\r\n", key, value ? value : "");
-            continue;
-        }
-        if (i == end && k < 0)
-            fprintf(f, "%s=%s\r\n", key, value ? value : "");
-        fprintf(f, "%s\r\n", lines[i]);
+        if (i == at)
+            fprintf(f, "%s=%s\r\n", key, value);
+        if (i != k)
+            fprintf(f, "%s\r\n", lines[i]);
     }
     if (end < 0)
         fprintf(f, "[%s]\r\n", section);
-    if (k < 0 && (end < 0 || end == n))
-        fprintf(f, "%s=%s\r\n", key, value ? value : "");
+    if (at < 0 || at >= n)
+        fprintf(f, "%s=%s\r\n", key, value);
     return fclose(f) == 0;
 }

@@ -18,19 +18,17 @@ Module asc_data_v48
             Else
                 dtype = "single"
             End If
-            Dim fs_ As New IO.FileStream(zz(i) & ex_id(i).Replace(".%", ".$"), IO.FileMode.Open, IO.FileAccess.Read)
-            Dim br_ As New System.IO.BinaryReader(fs_)
-            For j = 1 To step_N
-                If dtype = "single" Then
-                    br_.BaseStream.Position = (j - 1) * ex_sections(0, i) * ex_variables(0, i) * 4 + (ex_sections(1, i) - 1) * ex_variables(0, i) * 4 + (ex_variables(1, i) - 1) * 4
-                    ex_data(i, j - 1) = br_.ReadSingle * ex_unit(1, i) * ex_mult(i)
-                Else
-                    br_.BaseStream.Position = (j - 1) * ex_sections(0, i) * ex_variables(0, i) * 8 + (ex_sections(1, i) - 1) * ex_variables(0, i) * 8 + (ex_variables(1, i) - 1) * 8
-                    ex_data(i, j - 1) = br_.ReadDouble * ex_unit(1, i) * ex_mult(i)
-                End If
-            Next j
-            br_.Close()
-            fs_.Close()
+            Using fs_ As New IO.FileStream(zz(i) & ex_id(i).Replace(".%", ".$"), IO.FileMode.Open, IO.FileAccess.Read), br_ As New System.IO.BinaryReader(fs_)
+                For j = 1 To step_N
+                    If dtype = "single" Then
+                        br_.BaseStream.Position = (j - 1) * ex_sections(0, i) * ex_variables(0, i) * 4 + (ex_sections(1, i) - 1) * ex_variables(0, i) * 4 + (ex_variables(1, i) - 1) * 4
+                        ex_data(i, j - 1) = br_.ReadSingle * ex_unit(1, i) * ex_mult(i)
+                    Else
+                        br_.BaseStream.Position = (j - 1) * ex_sections(0, i) * ex_variables(0, i) * 8 + (ex_sections(1, i) - 1) * ex_variables(0, i) * 8 + (ex_variables(1, i) - 1) * 8
+                        ex_data(i, j - 1) = br_.ReadDouble * ex_unit(1, i) * ex_mult(i)
+                    End If
+                Next j
+            End Using
         Next i
 
 

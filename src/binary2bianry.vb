@@ -79,9 +79,9 @@ Public Class binary2bianry
 
         For i As Integer = 0 To str_dlc.Length - 1
             ' Strips the parent path and its separator to leave the folder name. For example,
-            ' "D:\in\dlc12" minus 6 characters gives "dlc12". This assumes the box has no trailing
-            ' backslash.
-            str_dlc(i) = str_dlc(i).Remove(0, txt_dir_in.Text.Length + 1)
+            ' "D:\in\dlc12" minus 6 characters gives "dlc12". A trailing separator in the box, as
+            ' in a drive root "D:\", is not counted twice.
+            str_dlc(i) = str_dlc(i).Remove(0, txt_dir_in.Text.TrimEnd("\"c, "/"c).Length + 1)
         Next
         list_dlc.Items.Clear()
         list_dlc.Items.AddRange(str_dlc)

@@ -4,17 +4,15 @@ Module binary_data
         Dim temp0(3) As Byte, temp(3) As Byte
         Dim j_t As Integer = 0
         For i = 1 To ex_id.Length - 1
-            Dim fs As New System.IO.FileStream(zz(i) & ex_id(i).Replace(".%", ".$"), IO.FileMode.Open, IO.FileAccess.Read)
-            Dim br As New System.IO.BinaryReader(fs)
-            For j = 1 To step_N
-                br.BaseStream.Position = (j - 1) * ex_sections(0, i) * ex_variables(0, i) * 4 + (ex_sections(1, i) - 1) * ex_variables(0, i) * 4 + (ex_variables(1, i) - 1) * 4
-                temp0 = BitConverter.GetBytes(CSng(br.ReadSingle * ex_unit(1, i) * ex_mult(i)))
-                For k = 0 To 3
-                    ex_data(i, (j - 1) * 4 + k) = temp0(k)
-                Next k
-            Next j
-            br.Close()
-            fs.Close()
+            Using fs As New System.IO.FileStream(zz(i) & ex_id(i).Replace(".%", ".$"), IO.FileMode.Open, IO.FileAccess.Read), br As New System.IO.BinaryReader(fs)
+                For j = 1 To step_N
+                    br.BaseStream.Position = (j - 1) * ex_sections(0, i) * ex_variables(0, i) * 4 + (ex_sections(1, i) - 1) * ex_variables(0, i) * 4 + (ex_variables(1, i) - 1) * 4
+                    temp0 = BitConverter.GetBytes(CSng(br.ReadSingle * ex_unit(1, i) * ex_mult(i)))
+                    For k = 0 To 3
+                        ex_data(i, (j - 1) * 4 + k) = temp0(k)
+                    Next k
+                Next j
+            End Using
         Next i
         For j = 1 To step_N
             temp = BitConverter.GetBytes(timestep * (j - 1))

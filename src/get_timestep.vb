@@ -9,7 +9,7 @@ Module get_timestep
         End If
         fs = New System.IO.FileStream(zz(1) & ex_id(1).Replace(".%", ".$"), IO.FileMode.Open, IO.FileAccess.Read)
         br = New System.IO.BinaryReader(fs)
-        step_N = fs.Length / 4 / ex_variables(0, 1) / ex_sections(0, 1)
+        step_N = fs.Length \ 4 \ ex_variables(0, 1) \ ex_sections(0, 1)
         br.Close()
         fs.Close()
     End Sub

@@ -14,7 +14,8 @@ Module real_time
         '7 -------------- combine strings
 
         '1
-        Dim current_year As String = Date.Now.Year
+        Dim current_now As Date = Date.Now
+        Dim current_year As String = current_now.Year
         Dim current_month, current_day, current_hour, current_minute, current_second, am_pm As String
         '2
         current_month = ""
@@ -23,38 +24,38 @@ Module real_time
         am_pm = ""
         current_minute = ""
         current_second = ""
-        If Date.Now.Month < 10 Then
-            current_month = "0" & Date.Now.Month
+        If current_now.Month < 10 Then
+            current_month = "0" & current_now.Month
         Else
-            current_month = Date.Now.Month
+            current_month = current_now.Month
         End If
         '3
-        If Date.Now.Day < 10 Then
-            current_day = "0" & Date.Now.Day
+        If current_now.Day < 10 Then
+            current_day = "0" & current_now.Day
         Else
-            current_day = Date.Now.Day
+            current_day = current_now.Day
         End If
         '4
-        If Date.Now.Hour < 12 Then
+        If current_now.Hour < 12 Then
             ' Hour is neither zero-padded nor reduced to 12-hour, so hour 14 prints as "14" with
             ' "PM" and hour 9 as "9" with "AM".
-            current_hour = Date.Now.Hour
+            current_hour = current_now.Hour
             am_pm = "AM"
         Else
-            current_hour = Date.Now.Hour
+            current_hour = current_now.Hour
             am_pm = "PM"
         End If
         '5
-        If Date.Now.Minute < 10 Then
-            current_minute = "0" & Date.Now.Minute
+        If current_now.Minute < 10 Then
+            current_minute = "0" & current_now.Minute
         Else
-            current_minute = Date.Now.Minute
+            current_minute = current_now.Minute
         End If
         '6
-        If Date.Now.Second < 10 Then
-            current_second = "0" & Date.Now.Second
+        If current_now.Second < 10 Then
+            current_second = "0" & current_now.Second
         Else
-            current_second = Date.Now.Second
+            current_second = current_now.Second
         End If
         '7
         export_content = export_content & current_month & "." & current_day & "." & current_year & vbCrLf & current_hour & ":" & current_minute & ":" & current_second & Space(1) & am_pm

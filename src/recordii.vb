@@ -27,11 +27,11 @@ Module recordii
     Public Sub process_write_rii(ByVal txt_dir_in As TextBox, ByVal txt_dir_out As System.Windows.Forms.TextBox, ByVal lb_record As Label)
         ' The path comes from the current working directory, not the executable's folder. Reads
         ' and writes only meet when both run from the same start directory. Section and key names
-        ' must match process_read_rii.
-        WriteINI("data_exchange", "dir_in_path", txt_dir_in.Text, Directory.GetCurrentDirectory() & "\subs\One-Click.ini")
-        WriteINI("data_exchange", "dir_out_path", txt_dir_out.Text, Directory.GetCurrentDirectory() & "\subs\One-Click.ini")
+        ' must match process_read_rii. A zero return means the file was not written.
+        Dim recorded As Boolean = WriteINI("data_exchange", "dir_in_path", txt_dir_in.Text, Directory.GetCurrentDirectory() & "\subs\One-Click.ini") <> 0
+        recorded = WriteINI("data_exchange", "dir_out_path", txt_dir_out.Text, Directory.GetCurrentDirectory() & "\subs\One-Click.ini") <> 0 And recorded
         lb_record.Visible = True
-        lb_record.Text = "Information is record at:" & vbCrLf & Now
+        lb_record.Text = If(recorded, "Information is record at:", "Information is not recorded at:") & vbCrLf & Now
         lb_record.ForeColor = Color.BlueViolet
 
     End Sub

@@ -51,6 +51,8 @@ Module var_variables
                     str_variable1 = str_variable1.Remove(0, s)
                 End If
             End If
+            ' Spaces after a name part it from the next one; a run of them makes no empty name.
+            str_variable1 = str_variable1.TrimStart(" "c)
             m += 1
         Loop
     End Sub

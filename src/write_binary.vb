@@ -23,14 +23,16 @@ Module write_binary
             End If
         Next
 
+        ' One reading of the clock, so the six fields tell one instant.
+        Dim stamp As Date = Date.Now
         sw_bin.Write(Asc("H"))
         ' Int of an Integer stays Integer, so each field is written as 4 bytes.
-        sw_bin.Write(Int(Date.Now.Year))
-        sw_bin.Write(Int(Date.Now.Month))
-        sw_bin.Write(Int(Date.Now.Day))
-        sw_bin.Write(Int(Date.Now.Hour))
-        sw_bin.Write(Int(Date.Now.Minute))
-        sw_bin.Write(Int(Date.Now.Second))
+        sw_bin.Write(Int(stamp.Year))
+        sw_bin.Write(Int(stamp.Month))
+        sw_bin.Write(Int(stamp.Day))
+        sw_bin.Write(Int(stamp.Hour))
+        sw_bin.Write(Int(stamp.Minute))
+        sw_bin.Write(Int(stamp.Second))
         sw_bin.Write(fillchars)
         sw_bin.Write(Asc("H"))
         sw_bin.Write(4480)

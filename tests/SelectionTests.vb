@@ -78,18 +78,25 @@ Public Class SelectionTests
     End Sub
 
     <Fact>
-    Sub GetVariableParsesUnquotedSectionsAsTheEditionSays()
+    Sub GetVariableParsesNamesAndUnquotedSectionsAsTheEditionSays()
         Dim root As String = NewFolder()
         Dim folder As String = Path.Combine(root, "dlc1", "run1")
         Directory.CreateDirectory(folder)
-        WriteGroup(folder, "run1", "23", "Blade 1 Loads: Principal axes", {"Mx"}, "FL", "AXIVAL" & vbTab & "0" & vbTab & "10" & vbTab & "20", 0)
-        WriteGroup(folder, "run1", "24", "Blade 2 Loads: Principal axes", {"Mx"}, "FL", "AXIVAL 0 10 20", 0)
+        WriteGroup(folder, "run1", "23", "Blade 1 Loads: Principal axes", {"Mx", "My"}, "FL FL", "AXIVAL" & vbTab & "0" & vbTab & "10" & vbTab & "20", 0)
+        WriteGroup(folder, "run1", "24", "Blade 2 Loads: Principal axes", {"Mx", "My"}, "FL FL", "AXIVAL 0 10 20", 0)
+        ' Names parted by two spaces, quoted and not.
+        For Each pair In {Tuple.Create("23", "'Mx'  'My'"), Tuple.Create("24", "Mx  My  ")}
+            Dim header As String = Path.Combine(folder, "run1.%" & pair.Item1)
+            File.WriteAllLines(header, File.ReadAllLines(header).Select(Function(line, i) If(i = 10, "VARIAB" & vbTab & pair.Item2, line)))
+        Next
         Using form As binary2bianry = NewForm(root)
             form.rbtn_v48.Checked = True
             ChooseGroup(form, "Blade 1 Loads: Principal axes")
+            Assert.Equal({"Mx", "My"}, Items(form.list_variable))
             Assert.Equal({"0", "10", "20"}, Items(form.list_section))
             form.rbtn_v46.Checked = True
             ChooseGroup(form, "Blade 2 Loads: Principal axes")
+            Assert.Equal({"Mx", "My"}, Items(form.list_variable))
             Assert.Equal({"0", "10", "20"}, Items(form.list_section))
         End Using
     End Sub

@@ -1,8 +1,8 @@
 Module asc_data
-    Sub process_asc_data(ByRef asc_data(,) As Single, ByVal zz() As String, ByVal timestep As Single, ByVal step_N As Integer, ByVal ex_id() As String, ByVal ex_sections(,) As String, ByVal ex_variables(,) As String, ByVal ex_unit(,) As String, ByVal ex_mult() As String, ByVal output_interval As Integer)
+    Sub process_asc_data(ByRef asc_data(,) As Single, ByVal exist_file() As String, ByVal timestep As Single, ByVal step_N As Integer, ByVal ex_id() As String, ByVal ex_sections(,) As String, ByVal ex_variables(,) As String, ByVal ex_unit(,) As String, ByVal ex_mult() As String, ByVal output_interval As Integer)
         Dim ex_data(ex_id.Length - 1, step_N - 1) As Single
         For i = 1 To ex_id.Length - 1
-            Using fs As New System.IO.FileStream(zz(i) & ex_id(i).Replace(".%", ".$"), IO.FileMode.Open, IO.FileAccess.Read), br As New System.IO.BinaryReader(fs)
+            Using fs As New System.IO.FileStream(exist_file(i) & ex_id(i).Replace(".%", ".$"), IO.FileMode.Open, IO.FileAccess.Read), br As New System.IO.BinaryReader(fs)
                 For j = 1 To step_N
                     br.BaseStream.Position = (j - 1) * ex_sections(0, i) * ex_variables(0, i) * 4 + (ex_sections(1, i) - 1) * ex_variables(0, i) * 4 + (ex_variables(1, i) - 1) * 4
                     ex_data(i, j - 1) = br.ReadSingle * ex_unit(1, i) * ex_mult(i)

@@ -1,5 +1,5 @@
 Module asc_data_v48
-    Sub process_asc_data_v48(ByRef asc_data(,) As Single, ByVal zz() As String, ByVal output_interval As Integer, ByVal ex_id() As String, ByVal ex_sections(,) As String, ByVal ex_variables(,) As String, ByVal ex_unit(,) As String, ByVal ex_mult() As String)
+    Sub process_asc_data_v48(ByRef asc_data(,) As Single, ByVal exist_file() As String, ByVal output_interval As Integer, ByVal ex_id() As String, ByVal ex_sections(,) As String, ByVal ex_variables(,) As String, ByVal ex_unit(,) As String, ByVal ex_mult() As String)
         'output result data:
         'REAL
         'variables    system.double
@@ -8,17 +8,17 @@ Module asc_data_v48
         Dim timestep As Single, step_N As Integer
         Dim dtype As String = ""
         Dim ex_data(ex_id.Length - 1, 0) As Single, ex_header() As String
-        Call get_step_N.process_get_step_N(zz, ex_id, ex_sections, ex_variables, timestep, step_N)
+        Call get_step_N.process_get_step_N(exist_file, ex_id, ex_sections, ex_variables, timestep, step_N)
         ReDim ex_data(ex_id.Length - 1, step_N - 1)
         ReDim asc_data((step_N - 1) \ output_interval, ex_id.Length - 1)
         For i = 1 To ex_id.Length - 1
-            ex_header = System.IO.File.ReadAllLines(zz(i) & ex_id(i))
+            ex_header = System.IO.File.ReadAllLines(exist_file(i) & ex_id(i))
             If ex_header(4) = "FORMAT" & vbTab & "R*8" Then
                 dtype = "double"
             Else
                 dtype = "single"
             End If
-            Using fs_ As New IO.FileStream(zz(i) & ex_id(i).Replace(".%", ".$"), IO.FileMode.Open, IO.FileAccess.Read), br_ As New System.IO.BinaryReader(fs_)
+            Using fs_ As New IO.FileStream(exist_file(i) & ex_id(i).Replace(".%", ".$"), IO.FileMode.Open, IO.FileAccess.Read), br_ As New System.IO.BinaryReader(fs_)
                 For j = 1 To step_N
                     If dtype = "single" Then
                         br_.BaseStream.Position = (j - 1) * ex_sections(0, i) * ex_variables(0, i) * 4 + (ex_sections(1, i) - 1) * ex_variables(0, i) * 4 + (ex_variables(1, i) - 1) * 4

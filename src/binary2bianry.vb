@@ -114,9 +114,9 @@ Public Class binary2bianry
             If list_dlc.GetItemCheckState(i) = CheckState.Checked Then
 
                 ' Data groups are read from the first subfolder only.
-                Dim str_thread() As String = Directory.GetDirectories(txt_dir_in.Text & "\" & list_dlc.Items(i))
+                Dim str_run() As String = Directory.GetDirectories(txt_dir_in.Text & "\" & list_dlc.Items(i))
 
-                Dim str_files() As String = Directory.GetFiles(str_thread(0))
+                Dim str_files() As String = Directory.GetFiles(str_run(0))
 
                 ' Rebuilt for every checked DLC, but only the first checked one is reached because
                 ' of Exit For below.
@@ -370,62 +370,62 @@ Public Class binary2bianry
     End Sub
 
     Private Sub btn_run_Click(sender As Object, e As EventArgs) Handles btn_run.Click
-        Dim output_file As String
+        Dim output_folder As String
         Dim out_type As String
-        Dim sc_rate As Integer
+        Dim output_interval As Integer
 
         Dim var_timestep As Single
         Dim value_length_timestep As Integer
 
 
-        Dim exsit_file(0) As String
+        Dim exist_file(0) As String
 
-        output_file = ""
+        output_folder = ""
         out_type = ""
-        ' N_ud has a minimum of 1, so the divisions by sc_rate below never divide by zero.
-        sc_rate = CInt(N_ud.Value)
+        ' N_ud has a minimum of 1, so the divisions by output_interval below never divide by zero.
+        output_interval = CInt(N_ud.Value)
 
         If Not out_dg.Rows.Count = 0 Then
             If rbtn_FB.Checked Then
-                output_file = txt_dir_out.Text & "\result\to_FLEX_binary"
+                output_folder = txt_dir_out.Text & "\result\to_FLEX_binary"
                 ' Both FLEX outputs write the sensor file first. Bladed output writes none, and
                 ' out_type stays "" for FLEX binary.
-                Call write_sensor.process_write_sensor(output_file, ex_id, ex_unit, ex_name, ex_desp)
+                Call write_sensor.process_write_sensor(output_folder, ex_id, ex_unit, ex_name, ex_desp)
             End If
             If rbtn_FA.Checked Then
-                output_file = txt_dir_out.Text & "\result\to_FLEX_asc"
+                output_folder = txt_dir_out.Text & "\result\to_FLEX_asc"
 
-                Call write_sensor.process_write_sensor(output_file, ex_id, ex_unit, ex_name, ex_desp)
+                Call write_sensor.process_write_sensor(output_folder, ex_id, ex_unit, ex_name, ex_desp)
                 out_type = "F"
             End If
             If rbtn_BA.Checked Then
-                output_file = txt_dir_out.Text & "\result\to_Bladed_asc"
+                output_folder = txt_dir_out.Text & "\result\to_Bladed_asc"
                 out_type = "B"
             End If
 
             For i As Integer = 0 To list_dlc.Items.Count - 1
-                Dim output_thread As String
+                Dim output_dlc As String
                 If list_dlc.GetItemCheckState(i) = CheckState.Checked Then
-                    output_thread = output_file & "\" & list_dlc.Items(i)
-                    Directory.CreateDirectory(output_thread)
+                    output_dlc = output_folder & "\" & list_dlc.Items(i)
+                    Directory.CreateDirectory(output_dlc)
 
-                    Dim str_thread() As String = Directory.GetDirectories(txt_dir_in.Text & "\" & list_dlc.Items(i))
+                    Dim str_run() As String = Directory.GetDirectories(txt_dir_in.Text & "\" & list_dlc.Items(i))
 
                     ' Unlike btn_dg, this processes every subfolder of each checked DLC.
-                    For j As Integer = 0 To str_thread.Length - 1
+                    For j As Integer = 0 To str_run.Length - 1
                         ' Mono ends the path with "/run"; the writers take the run name after the last "\".
-                        str_thread(j) = str_thread(j).Replace("/", "\")
-                        Dim str_files() As String = Directory.GetFiles(str_thread(j))
+                        str_run(j) = str_run(j).Replace("/", "\")
+                        Dim str_files() As String = Directory.GetFiles(str_run(j))
 
                         ' Holds the first file per channel in ex_id order, with slot 0 unused. A
                         ' channel whose extension has no file adds no entry.
-                        ReDim exsit_file(0)
+                        ReDim exist_file(0)
                         For k_exid As Integer = 1 To ex_id.Length - 1
                             For k As Integer = 0 To str_files.Length - 1
                                 If str_files(k).Substring(str_files(k).LastIndexOf(".")) = ex_id(k_exid) Then
-                                    ReDim Preserve exsit_file(exsit_file.Length)
+                                    ReDim Preserve exist_file(exist_file.Length)
                                     ' Keeps the path up to the last dot, dropping the extension.
-                                    exsit_file(exsit_file.Length - 1) = str_files(k).Remove(str_files(k).LastIndexOf("."), str_files(k).Length - str_files(k).LastIndexOf("."))
+                                    exist_file(exist_file.Length - 1) = str_files(k).Remove(str_files(k).LastIndexOf("."), str_files(k).Length - str_files(k).LastIndexOf("."))
                                     Exit For
                                 End If
                             Next
@@ -439,9 +439,9 @@ Public Class binary2bianry
                                 ' sized no buffer here.
                                 Dim ds(0) As Byte
 
-                                Call binary_data_v48.process_binary_data_v48(ds, exsit_file, ex_id, ex_sections, ex_variables, ex_unit, ex_mult, sc_rate)
+                                Call binary_data_v48.process_binary_data_v48(ds, exist_file, ex_id, ex_sections, ex_variables, ex_unit, ex_mult, output_interval)
 
-                                Call write_binary.process_write_binary(output_thread, str_thread(j), ex_id, ds)
+                                Call write_binary.process_write_binary(output_dlc, str_run(j), ex_id, ds)
 
                                 ReDim ds(0)
 
@@ -449,32 +449,32 @@ Public Class binary2bianry
 
                                 Dim fds(0, 0) As Single
 
-                                Call asc_data_v48.process_asc_data_v48(fds, exsit_file, sc_rate, ex_id, ex_sections, ex_variables, ex_unit, ex_mult)
-                                Call write_asc_v48.process_write_asc_v48(fds, str_thread(j), out_type, ex_id, ex_name, ex_unit, output_thread)
+                                Call asc_data_v48.process_asc_data_v48(fds, exist_file, output_interval, ex_id, ex_sections, ex_variables, ex_unit, ex_mult)
+                                Call write_asc_v48.process_write_asc_v48(fds, str_run(j), out_type, ex_id, ex_name, ex_unit, output_dlc)
                                 ReDim fds(0, 0)
                             End If
                         Else
-                            Call get_timestep.process_get_timestep(var_timestep, value_length_timestep, exsit_file, ex_id, ex_variables, ex_sections)
+                            Call get_timestep.process_get_timestep(var_timestep, value_length_timestep, exist_file, ex_id, ex_variables, ex_sections)
 
 
                             If rbtn_FB.Checked Then
                                 ' The size counts ex_id.Length, including slot 0, at 4 bytes each.
                                 ' For example, 11 × 6000 × 4 / 2 = 132000 bytes, which gives
                                 ' indices 0 to 131999. Rows are steps 0, N, 2N…, so the count rounds up.
-                                Dim ds(ex_id.Length * 4 * ((value_length_timestep - 1) \ sc_rate + 1) - 1) As Byte
+                                Dim ds(ex_id.Length * 4 * ((value_length_timestep - 1) \ output_interval + 1) - 1) As Byte
 
-                                Call binary_data.process_binary_data(ds, exsit_file, var_timestep, value_length_timestep, ex_id, ex_sections, ex_variables, ex_unit, ex_mult, sc_rate)
+                                Call binary_data.process_binary_data(ds, exist_file, var_timestep, value_length_timestep, ex_id, ex_sections, ex_variables, ex_unit, ex_mult, output_interval)
 
-                                Call write_binary.process_write_binary(output_thread, str_thread(j), ex_id, ds)
+                                Call write_binary.process_write_binary(output_dlc, str_run(j), ex_id, ds)
 
                                 ' Frees the buffer before the next subfolder.
                                 ReDim ds(0)
                             ElseIf rbtn_FA.Checked Or rbtn_BA.Checked Then
                                 ' One row per output step and one column per ex_id slot.
-                                Dim fds((value_length_timestep - 1) \ sc_rate, ex_id.Length - 1) As Single
+                                Dim fds((value_length_timestep - 1) \ output_interval, ex_id.Length - 1) As Single
 
-                                Call asc_data.process_asc_data(fds, exsit_file, var_timestep, value_length_timestep, ex_id, ex_sections, ex_variables, ex_unit, ex_mult, sc_rate)
-                                Call write_asc.process_write_asc(fds, str_thread(j), out_type, ex_id, ex_name, ex_unit, fds.GetLength(0), output_thread)
+                                Call asc_data.process_asc_data(fds, exist_file, var_timestep, value_length_timestep, ex_id, ex_sections, ex_variables, ex_unit, ex_mult, output_interval)
+                                Call write_asc.process_write_asc(fds, str_run(j), out_type, ex_id, ex_name, ex_unit, fds.GetLength(0), output_dlc)
 
                                 ReDim fds(0, 0)
                             End If

@@ -3,15 +3,15 @@ Module recordii
     Private Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
     Private Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
     ''' <summary>
-    ''' The third argument is the value stored under the key, despite its name. The result is the
-    ''' Win32 return value, where zero means failure.
+    ''' Stores lpString under the key. The result is the Win32 return value, where zero means
+    ''' failure.
     ''' </summary>
-    Public Function WriteINI(ByVal Section As String, ByVal AppName As String, ByVal lpDefault As String, ByVal FileName As String) As Long
+    Public Function WriteINI(ByVal Section As String, ByVal KeyName As String, ByVal lpString As String, ByVal FileName As String) As Long
 
-        WriteINI = WritePrivateProfileString(Section, AppName, lpDefault, FileName)
+        WriteINI = WritePrivateProfileString(Section, KeyName, lpString, FileName)
     End Function
     '从INI文件中读取设置信息
-    Public Function GetINI(ByVal Section As String, ByVal AppName As String, ByVal lpDefault As String, ByVal FileName As String) As String
+    Public Function GetINI(ByVal Section As String, ByVal KeyName As String, ByVal lpDefault As String, ByVal FileName As String) As String
         '读取时指定缺省值lpDefault和读取文件名FileName
         Dim lpReturnedString As String
         ' A 256-character buffer of nulls. The API null-terminates what it copies, so at most 255
@@ -19,7 +19,7 @@ Module recordii
         lpReturnedString = LSet(vbNullChar, 256)
         ' When the key or file is missing, lpDefault is copied instead. The result is cut at the
         ' first null, so it never carries the buffer padding.
-        GetPrivateProfileString(Section, AppName, lpDefault, lpReturnedString, Len(lpReturnedString), FileName)
+        GetPrivateProfileString(Section, KeyName, lpDefault, lpReturnedString, Len(lpReturnedString), FileName)
         'GetPrivateProfileString返回真正读取到的字符串数。
         '如果未读到，则为缺省值数lpDefault。
         GetINI = Left(lpReturnedString, InStr(lpReturnedString, Chr(0)) - 1)

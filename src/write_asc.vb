@@ -7,7 +7,7 @@ Module write_asc
     ''' step_N must not exceed the first dimension of asc_data; a smaller value writes only the
     ''' first step_N rows. ex_id.Length must equal the column count.
     ''' </summary>
-    Public Sub process_write_asc(ByVal asc_data As Single(,), ByVal zz As String, ByVal asc_type As String, ByVal ex_id() As String, ByVal ex_name() As String, ByVal ex_unit As String(,), ByVal step_N As Integer, ByVal out_folder As String)
+    Public Sub process_write_asc(ByVal asc_data As Single(,), ByVal run_path As String, ByVal asc_type As String, ByVal ex_id() As String, ByVal ex_name() As String, ByVal ex_unit As String(,), ByVal step_N As Integer, ByVal out_folder As String)
         Dim num_single As Single
         Dim num_string As String
         Dim s_all As String = ""
@@ -21,14 +21,14 @@ Module write_asc
             '1 ------------define the output string to write to ascii file
             Call real_time.process_real_time(s_all)
 
-            s_all = zz.Substring(zz.LastIndexOf("\") + 1) & vbCrLf &
+            s_all = run_path.Substring(run_path.LastIndexOf("\") + 1) & vbCrLf &
                 s_all & vbCrLf &
                 ex_id.Length - 1 & vbCrLf
 
             ' Creates or overwrites the file with the header; the writer then appends rows in the
             ' system ANSI encoding.
-            File.WriteAllText(out_folder & "\" & zz.Substring(zz.LastIndexOf("\") + 1) & ".txt", s_all)
-            sw = New StreamWriter(out_folder & "\" & zz.Substring(zz.LastIndexOf("\") + 1) & ".txt", True, System.Text.Encoding.Default)
+            File.WriteAllText(out_folder & "\" & run_path.Substring(run_path.LastIndexOf("\") + 1) & ".txt", s_all)
+            sw = New StreamWriter(out_folder & "\" & run_path.Substring(run_path.LastIndexOf("\") + 1) & ".txt", True, System.Text.Encoding.Default)
 
             For i = 0 To (step_N - 1)
                 s_all = ""
@@ -56,7 +56,7 @@ Module write_asc
 
         ElseIf asc_type = "B" Then
             '1 ------------============================================================== header process of .txt
-            s_all = zz.Substring(zz.LastIndexOf("\") + 1) & vbCrLf & vbTab & "Time"
+            s_all = run_path.Substring(run_path.LastIndexOf("\") + 1) & vbCrLf & vbTab & "Time"
             ' Column 0 is always "Time" in seconds, so names and units are read from index 1.
             For j = 1 To ex_id.Length - 1
                 s_all += vbTab & ex_name(j)
@@ -68,8 +68,8 @@ Module write_asc
 
             Next
 
-            File.WriteAllText(out_folder & "\" & zz.Substring(zz.LastIndexOf("\") + 1) & ".txt", s_all & vbCrLf)
-            sw = New StreamWriter(out_folder & "\" & zz.Substring(zz.LastIndexOf("\") + 1) & ".txt", True, System.Text.Encoding.Default)
+            File.WriteAllText(out_folder & "\" & run_path.Substring(run_path.LastIndexOf("\") + 1) & ".txt", s_all & vbCrLf)
+            sw = New StreamWriter(out_folder & "\" & run_path.Substring(run_path.LastIndexOf("\") + 1) & ".txt", True, System.Text.Encoding.Default)
 
             For i = 0 To (step_N - 1)
 

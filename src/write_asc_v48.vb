@@ -2,7 +2,7 @@ Imports System.IO
 
 Module write_asc_v48
     Private sw As StreamWriter
-    Public Sub process_write_asc_v48(ByVal asc_data As Single(,), ByVal zz As String, ByVal asc_type As String, ByVal ex_id() As String, ByVal ex_name() As String, ByVal ex_unit As String(,), ByVal out_folder As String)
+    Public Sub process_write_asc_v48(ByVal asc_data As Single(,), ByVal run_path As String, ByVal asc_type As String, ByVal ex_id() As String, ByVal ex_name() As String, ByVal ex_unit As String(,), ByVal out_folder As String)
         Dim num_single As Single
         Dim num_string As String
         Dim s_all As String = ""
@@ -16,14 +16,14 @@ Module write_asc_v48
             '1 ------------define the output string to write to ascii file
             Call real_time.process_real_time(s_all)
             '2 ------------export content: header process
-            s_all = zz.Substring(zz.LastIndexOf("\") + 1) & vbCrLf &
+            s_all = run_path.Substring(run_path.LastIndexOf("\") + 1) & vbCrLf &
                     s_all & vbCrLf &
                     ex_id.Length - 1 & vbCrLf
 
             ' WriteAllText creates the file with the header, then the StreamWriter appends rows in
             ' the system ANSI encoding.
-            File.WriteAllText(out_folder & "\" & zz.Substring(zz.LastIndexOf("\") + 1) & ".txt", s_all)
-            sw = New StreamWriter(out_folder & "\" & zz.Substring(zz.LastIndexOf("\") + 1) & ".txt", True, System.Text.Encoding.Default)
+            File.WriteAllText(out_folder & "\" & run_path.Substring(run_path.LastIndexOf("\") + 1) & ".txt", s_all)
+            sw = New StreamWriter(out_folder & "\" & run_path.Substring(run_path.LastIndexOf("\") + 1) & ".txt", True, System.Text.Encoding.Default)
 
             '4 ------------loop output results
             For i As Integer = 0 To (asc_data.Length / (ex_id.Length) - 1)
@@ -52,7 +52,7 @@ Module write_asc_v48
 
         ElseIf asc_type = "B" Then
             '1 ------------============================================================== header process of .txt
-            s_all = zz.Substring(zz.LastIndexOf("\") + 1) & vbCrLf & vbTab & "Time"
+            s_all = run_path.Substring(run_path.LastIndexOf("\") + 1) & vbCrLf & vbTab & "Time"
             ' Column 0 is always labelled "Time" and "(s)", so ex_name and ex_unit are read from
             ' index 1.
             For j = 1 To ex_id.Length - 1
@@ -64,8 +64,8 @@ Module write_asc_v48
                 s_all += vbTab & "(" & ex_unit(0, s) & ")"
             Next
 
-            File.WriteAllText(out_folder & "\" & zz.Substring(zz.LastIndexOf("\") + 1) & ".txt", s_all & vbCrLf)
-            sw = New StreamWriter(out_folder & "\" & zz.Substring(zz.LastIndexOf("\") + 1) & ".txt", True, System.Text.Encoding.Default)
+            File.WriteAllText(out_folder & "\" & run_path.Substring(run_path.LastIndexOf("\") + 1) & ".txt", s_all & vbCrLf)
+            sw = New StreamWriter(out_folder & "\" & run_path.Substring(run_path.LastIndexOf("\") + 1) & ".txt", True, System.Text.Encoding.Default)
 
             For i As Integer = 0 To (asc_data.Length / (ex_id.Length) - 1)
 

@@ -7,10 +7,10 @@ Module write_binary
     ''' date-time fields, 160 name characters, Int32 72, Int32 4480, Int32 variable count, Int32
     ''' 4480, then the raw data bytes.
     ''' </summary>
-    Public Sub process_write_binary(ByVal out_folder As String, ByVal zz As String, ByVal ex_id As String(), ByVal binary_data As Byte())
-        Dim fs As FileStream = New FileStream(out_folder & "\" & zz.Substring(zz.LastIndexOf("\") + 1) & ".bin", FileMode.Create, FileAccess.Write)
+    Public Sub process_write_binary(ByVal out_folder As String, ByVal run_path As String, ByVal ex_id As String(), ByVal binary_data As Byte())
+        Dim fs As FileStream = New FileStream(out_folder & "\" & run_path.Substring(run_path.LastIndexOf("\") + 1) & ".bin", FileMode.Create, FileAccess.Write)
         Dim sw_bin As BinaryWriter = New BinaryWriter(fs)
-        Dim chars As Char() = zz.Substring(zz.LastIndexOf("\") + 1).ToCharArray()
+        Dim chars As Char() = run_path.Substring(run_path.LastIndexOf("\") + 1).ToCharArray()
         ' 160 slots: longer names are cut and shorter ones padded with "#". BinaryWriter encodes
         ' chars as UTF-8, so a non-ASCII character takes more than one byte and shifts every later
         ' offset.

@@ -124,9 +124,9 @@ Public Class binary2bianry
 
                 For j = 0 To str_files.Length - 1
                     ' Keeps files whose extension starts with ".%", except those ending in "37" or
-                    ' "47". A file name with no dot makes LastIndexOf return -1 and ToCharArray
+                    ' "47". A file name with no dot makes LastIndexOf return -1 and Substring
                     ' throw.
-                    If New String(str_files(j).ToCharArray(str_files(j).LastIndexOf("."), 2)) = ".%" Then
+                    If str_files(j).Substring(str_files(j).LastIndexOf("."), 2) = ".%" Then
                         If Not str_files(j).Substring(str_files(j).Length - 2) = "37" And Not str_files(j).Substring(str_files(j).Length - 2) = "47" Then
                             ReDim Preserve path_dg(path_dg.Length)
                             path_dg(path_dg.Length - 1) = str_files(j)

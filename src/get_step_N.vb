@@ -1,6 +1,6 @@
 Module get_step_N
     Sub process_get_step_N(ByVal exist_file() As String, ByVal ex_id() As String, ByVal ex_sections(,) As String, ByVal ex_variables(,) As String, ByRef timestep As Single, ByRef step_N As Integer)
-        Using fs As New System.IO.FileStream(exist_file(1) & ex_id(1).Replace(".%", ".$"), IO.FileMode.Open, IO.FileAccess.Read), br As New System.IO.BinaryReader(fs)
+        Using fs As New System.IO.FileStream(exist_file(1) & ex_id(1).Replace(".%", ".$"), IO.FileMode.Open, IO.FileAccess.Read)
             Dim ex_header() As String = IO.File.ReadAllLines(exist_file(1) & ex_id(1))
             If ex_header(16).IndexOf("STEP") = 0 Then
                 timestep = ex_header(16).Substring("STEP".Length)

@@ -18,12 +18,6 @@ Module real_time
         Dim current_year As String = current_now.Year
         Dim current_month, current_day, current_hour, current_minute, current_second, am_pm As String
         '2
-        current_month = ""
-        current_day = ""
-        current_hour = ""
-        am_pm = ""
-        current_minute = ""
-        current_second = ""
         If current_now.Month < 10 Then
             current_month = "0" & current_now.Month
         Else

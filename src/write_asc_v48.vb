@@ -73,7 +73,6 @@ Module write_asc_v48
                 'all variable item
                 For j = 0 To ex_id.Length - 1
                     num_single = asc_data(i, j)
-                    num_string = CStr(num_single)
                     num_string = Format(num_single, "E")
                     num_string = num_string.Remove(num_string.IndexOf("E") + 2, 1)
                     s_all += vbTab & num_string

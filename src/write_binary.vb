@@ -26,13 +26,12 @@ Module write_binary
         ' One reading of the clock, so the six fields tell one instant.
         Dim stamp As Date = Date.Now
         sw_bin.Write(Asc("H"))
-        ' Int of an Integer stays Integer, so each field is written as 4 bytes.
-        sw_bin.Write(Int(stamp.Year))
-        sw_bin.Write(Int(stamp.Month))
-        sw_bin.Write(Int(stamp.Day))
-        sw_bin.Write(Int(stamp.Hour))
-        sw_bin.Write(Int(stamp.Minute))
-        sw_bin.Write(Int(stamp.Second))
+        sw_bin.Write(stamp.Year)
+        sw_bin.Write(stamp.Month)
+        sw_bin.Write(stamp.Day)
+        sw_bin.Write(stamp.Hour)
+        sw_bin.Write(stamp.Minute)
+        sw_bin.Write(stamp.Second)
         sw_bin.Write(fillchars)
         sw_bin.Write(Asc("H"))
         sw_bin.Write(4480)

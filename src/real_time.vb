@@ -5,31 +5,19 @@ Module real_time
     ''' </summary>
     Public Sub process_real_time(ByRef export_content As String)
 
-        '1 -------------- get current time in character-string, combine them to one comprehensive string
-        '2 -------------- if month is less than 10, add a "0" preceeding the real month
-        '3 -------------- if day is less than 10, add a "0" preceeding the real day
-        '4 -------------- processing hour format
-        '5 -------------- if minute is less than 10, add a "0" preceeding the real minute
-        '6 -------------- if second is less than 10, add a "0" preceeding the second
-        '7 -------------- combine strings
-
-        '1
         Dim current_now As Date = Date.Now
         Dim current_year As String = current_now.Year
         Dim current_month, current_day, current_hour, current_minute, current_second, am_pm As String
-        '2
         If current_now.Month < 10 Then
             current_month = "0" & current_now.Month
         Else
             current_month = current_now.Month
         End If
-        '3
         If current_now.Day < 10 Then
             current_day = "0" & current_now.Day
         Else
             current_day = current_now.Day
         End If
-        '4
         If current_now.Hour < 12 Then
             ' Hour is neither zero-padded nor reduced to 12-hour, so hour 14 prints as "14" with
             ' "PM" and hour 9 as "9" with "AM".
@@ -39,19 +27,16 @@ Module real_time
             current_hour = current_now.Hour
             am_pm = "PM"
         End If
-        '5
         If current_now.Minute < 10 Then
             current_minute = "0" & current_now.Minute
         Else
             current_minute = current_now.Minute
         End If
-        '6
         If current_now.Second < 10 Then
             current_second = "0" & current_now.Second
         Else
             current_second = current_now.Second
         End If
-        '7
         export_content = export_content & current_month & "." & current_day & "." & current_year & vbCrLf & current_hour & ":" & current_minute & ":" & current_second & Space(1) & am_pm
     End Sub
 End Module

@@ -8,12 +8,6 @@ Module var_sections
         '-Station should be treated differently:    SECNAM 'Tower member loads - local coordinates'
         'we should list all the section name before collapse the section names: e.g., tower members
         '
-        '1 ------------retrieve information of the section names and variable section
-        '2 ------------table process:If the section name the specific table list below, modify the "SecName" as 1
-        '3 ------------examine if variable section contain 'station'
-        '4 ------------collect the content under certain variable section
-
-        '2 ----------table process:If the section name the specific table list below, modify the "SecName" as 1
         Dim SecName As String = strtxt(9)
         ' Tabs are kept here, unlike the v48 variant. Only a piece that is exactly one tab is
         ' dropped, and tab-separated names stay joined in one piece.
@@ -33,7 +27,6 @@ Module var_sections
             SecName = "1"
         End If
 
-        '3 ----------examine if variable section contain 'station'
         If SecName = "1" Then 'this section in (apostrophe)
             Dim varSec_apostrophe() As String = varSec.Split("'")
 

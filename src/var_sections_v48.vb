@@ -8,12 +8,6 @@ Module var_sections_v48
         '-Station should be treated differently:    SECNAM 'Tower member loads - local coordinates'
         'we should list all the section name before collapse the section names: e.g., tower members
         '
-        '1 ------------retrieve information of the section names and variable section
-        '2 ------------table process:If the section name the specific table list below, modify the "SecName" as 1
-        '3 ------------examine if variable section contain 'station'
-        '4 ------------collect the content under certain variable section
-
-        '2 ----------table process:If the section name the specific table list below, modify the "SecName" as 1
         Dim SecName As String = strtxt(9)
         ' Tabs become spaces here, so tab-separated items split like space-separated ones.
         Dim varSec As String = strtxt(15).Replace(vbTab, " ")
@@ -32,7 +26,6 @@ Module var_sections_v48
             SecName = "1"
         End If
 
-        '3 ----------examine if variable section contain 'station'
         If SecName = "1" Then 'this section in (apostrophe)
             Dim varSec_apostrophe() As String = varSec.Split("'")
             ' Piece 0 is the text before the first quote and is skipped. The pieces between quoted

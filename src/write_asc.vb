@@ -13,12 +13,6 @@ Module write_asc
         Dim s_all As String = ""
 
         If asc_type = "F" Then
-            '1 ------------define the output string to write to ascii file
-            '2 ------------export content: header process
-            '3 ------------combine information together
-            '4 ------------loop output results
-
-            '1 ------------define the output string to write to ascii file
             Call real_time.process_real_time(s_all)
 
             s_all = run_path.Substring(run_path.LastIndexOf("\") + 1) & vbCrLf &
@@ -55,7 +49,6 @@ Module write_asc
             sw = Nothing
 
         ElseIf asc_type = "B" Then
-            '1 ------------============================================================== header process of .txt
             s_all = run_path.Substring(run_path.LastIndexOf("\") + 1) & vbCrLf & vbTab & "Time"
             ' Column 0 is always "Time" in seconds, so names and units are read from index 1.
             For j = 1 To ex_id.Length - 1

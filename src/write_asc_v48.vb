@@ -8,14 +8,7 @@ Module write_asc_v48
         Dim s_all As String = ""
 
         If asc_type = "F" Then
-            '1 ------------define the output string to write to ascii file
-            '2 ------------export content: header process
-            '3 ------------combine information together
-            '4 ------------loop output results
-            '=============================================================== header process of .txt
-            '1 ------------define the output string to write to ascii file
             Call real_time.process_real_time(s_all)
-            '2 ------------export content: header process
             s_all = run_path.Substring(run_path.LastIndexOf("\") + 1) & vbCrLf &
                     s_all & vbCrLf &
                     ex_id.Length - 1 & vbCrLf
@@ -25,7 +18,6 @@ Module write_asc_v48
             File.WriteAllText(out_folder & "\" & run_path.Substring(run_path.LastIndexOf("\") + 1) & ".txt", s_all)
             sw = New StreamWriter(out_folder & "\" & run_path.Substring(run_path.LastIndexOf("\") + 1) & ".txt", True, System.Text.Encoding.Default)
 
-            '4 ------------loop output results
             For i As Integer = 0 To (asc_data.Length / (ex_id.Length) - 1)
                 s_all = ""
 
@@ -51,7 +43,6 @@ Module write_asc_v48
             sw = Nothing
 
         ElseIf asc_type = "B" Then
-            '1 ------------============================================================== header process of .txt
             s_all = run_path.Substring(run_path.LastIndexOf("\") + 1) & vbCrLf & vbTab & "Time"
             ' Column 0 is always labelled "Time" and "(s)", so ex_name and ex_unit are read from
             ' index 1.
